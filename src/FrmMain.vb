@@ -4,6 +4,10 @@ Partial Public Class FrmMain
     Dim UARTx_BUF(1024) As Byte
     Dim CPU_BUF(1024) As Byte
     Dim hexout(100) As Byte
+    Dim COM As String
+    Dim temp As String
+    Dim RX_TIMEOUT As Integer
+    Dim stu As Integer
 
     Public Sub New()
         InitializeComponent()
