@@ -403,19 +403,20 @@ Partial Public Class FrmMain
         Return k
     End Function
     ''' <summary>
-    ''' Sends nothing when the port is closed. Any exception from the write is swallowed, so a
-    ''' failed command gives no feedback.
+    ''' Sends nothing when the port is closed. A failed write shows its error in a message box.
     ''' </summary>
     Sub SerialPort_out(ByVal cmd As String)
         Try
             If SerialPort1.IsOpen Then
                 ' UARTx_BUF_LEN is reset only when a command is actually sent.
-                UARTx_BUF_LEN = 0
+                SyncLock UARTx_BUF
+                    UARTx_BUF_LEN = 0
+                End SyncLock
                 ' WriteLine appends the port's NewLine after the CR LF already added here.
                 SerialPort1.WriteLine(cmd + vbCrLf)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -46,7 +46,7 @@ Partial Public Class FrmMain
 
     ''' <summary>
     ''' Raised on a worker thread, not the UI thread. It only fills the buffer and counters that
-    ''' Timer1 reads on the UI thread.
+    ''' Timer1 reads on the UI thread. Both take the lock on UARTx_BUF while they use them.
     ''' </summary>
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
 
@@ -56,17 +56,25 @@ Partial Public Class FrmMain
         If (n > 0) = False Then
             Exit Sub
         End If
-        For i = 1 To n
-            UARTx_BUF(UARTx_BUF_LEN) = SerialPort1.ReadByte
-            ' The zero after each byte keeps the buffer terminated. It is overwritten by the next
-            ' byte.
-            UARTx_BUF(UARTx_BUF_LEN + 1) = 0
-            UARTx_BUF_LEN = UARTx_BUF_LEN + 1
+        SyncLock UARTx_BUF
+            For i = 1 To n
+                ' Bytes past the end of the buffer are read and dropped. The last place is kept for
+                ' the terminating zero.
+                If UARTx_BUF_LEN >= UARTx_BUF.Length - 1 Then
+                    SerialPort1.ReadByte()
+                Else
+                    UARTx_BUF(UARTx_BUF_LEN) = SerialPort1.ReadByte
+                    ' The zero after each byte keeps the buffer terminated. It is overwritten by the
+                    ' next byte.
+                    UARTx_BUF(UARTx_BUF_LEN + 1) = 0
+                    UARTx_BUF_LEN = UARTx_BUF_LEN + 1
+                End If
 
-            ' Restarts the quiet-period count that Timer1 uses to find the end of a reply.
-            RX_TIMEOUT = 0
+                ' Restarts the quiet-period count that Timer1 uses to find the end of a reply.
+                RX_TIMEOUT = 0
 
-        Next
+            Next
+        End SyncLock
 
     End Sub
 
@@ -129,14 +137,16 @@ Partial Public Class FrmMain
                 RichTextBox1.Clear()
 
                 ' Clearing the length before sending makes the reply start at index 0.
-                UARTx_BUF_LEN = 0
+                SyncLock UARTx_BUF
+                    UARTx_BUF_LEN = 0
+                End SyncLock
                 ' WriteLine also appends the port's NewLine after the vbCrLf.
                 SerialPort1.WriteLine("AT+SET=READ" & vbCrLf)
                 save_stu.Value = 0
                 Timer2.Start()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -163,6 +173,7 @@ Partial Public Class FrmMain
                 Timer2.Start()
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -541,35 +552,39 @@ Partial Public Class FrmMain
             If SerialPort1.IsOpen Then
                 RichTextBox1.Clear()
 
-                UARTx_BUF_LEN = 0
+                SyncLock UARTx_BUF
+                    UARTx_BUF_LEN = 0
+                End SyncLock
                 SerialPort1.WriteLine("AT+VER=?" & vbCrLf)
                 save_stu.Value = 0
                 Timer2.Start()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        RX_TIMEOUT += 1 'timeout=2s
-        ' DataReceived zeroes RX_TIMEOUT on every byte, so a reply counts as finished only after
-        ' more than 2 ticks with no new bytes.
-        If RX_TIMEOUT > 2 Then
-            ' An empty buffer restarts the quiet count, so an idle port never triggers parsing.
-            If UARTx_BUF_LEN = 0 Then RX_TIMEOUT = 0 : Exit Sub '没有数据
-            ' A reply of exactly 517 bytes is a settings block: a 5-byte header plus 512 data
-            ' bytes. Any other length is shown as text, so a short or padded block never reaches
-            ' read_set.
-            If UARTx_BUF_LEN = 517 Then '接收TNC-X数据
-                stu = read_set()
-            ElseIf UARTx_BUF_LEN > 0 Then  '接收其他数据
-                read_other()
+        SyncLock UARTx_BUF
+            RX_TIMEOUT += 1 'timeout=2s
+            ' DataReceived zeroes RX_TIMEOUT on every byte, so a reply counts as finished only
+            ' after more than 2 ticks with no new bytes.
+            If RX_TIMEOUT > 2 Then
+                ' An empty buffer restarts the quiet count, so an idle port never triggers parsing.
+                If UARTx_BUF_LEN = 0 Then RX_TIMEOUT = 0 : Exit Sub '没有数据
+                ' A reply of exactly 517 bytes is a settings block: a 5-byte header plus 512
+                ' data bytes. Any other length is shown as text, so a short or padded block never
+                ' reaches read_set.
+                If UARTx_BUF_LEN = 517 Then '接收TNC-X数据
+                    stu = read_set()
+                ElseIf UARTx_BUF_LEN > 0 Then  '接收其他数据
+                    read_other()
 
+                End If
+                RX_TIMEOUT = 0
+                UARTx_BUF_LEN = 0
+                UARTx_BUF(0) = 0
             End If
-            RX_TIMEOUT = 0
-            UARTx_BUF_LEN = 0
-            UARTx_BUF(0) = 0
-        End If
+        End SyncLock
         ' read_set returns 1 only when every field loaded, so the firmware version is requested
         ' only after a good settings read. Its reply is later shown by read_other.
         If stu = 1 Then stu = 0 : READ_VER() 'read ver

@@ -157,6 +157,9 @@ Public Class TncTests
     Sub Command_buttons_show_the_answer_after_a_timestamp()
         File.WriteAllBytes("COM3.bin", Block())
         Connect()
+        ' A reply longer than the receive buffer is cut short, and later replies still arrive.
+        f.SerialPort_out(New String("A"c, 1100))
+        WaitFor(Function() f.RichTextBox1.Text.Length > 1000)
         For Each c In {f.Button19, f.Button2, f.Button3, f.Button9, f.Button8, f.Button10, f.Button17, f.Button20, f.Button21}
             Dim before = f.RichTextBox1.Text.Length
             c.PerformClick()
