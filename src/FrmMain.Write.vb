@@ -431,7 +431,7 @@ Partial Public Class FrmMain
         SerialPort_out("AT+LIST=CLEAN")
     End Sub
 
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         SerialPort_out("AT+WIFI=INIT")
     End Sub
 

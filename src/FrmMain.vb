@@ -78,7 +78,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOpen.Click '打开串口
+    Private Sub ButOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButOpen.Click '打开串口
         Try
             ' The same button toggles: it closes an open port or opens the selected one.
             If (SerialPort1.IsOpen = True) Then '可以关闭
