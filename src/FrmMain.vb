@@ -53,7 +53,7 @@ Partial Public Class FrmMain
         Dim i, n As Integer
 
         n = SerialPort1.BytesToRead
-        If (n > 0) = False Then
+        If n <= 0 Then
             Exit Sub
         End If
         SyncLock UARTx_BUF
